@@ -60,7 +60,7 @@ Friend Class ClsCopy
         While vCopied < vSrcFile.Length
           ' The last block shrinks to the remainder. For example, 5000 bytes are copied as 2048,
           ' 2048 and 904.
-          vParse = Min(vParse, CInt(vSrcFile.Length - vCopied))
+          vParse = MdlFriend.Min(vParse, CInt(vSrcFile.Length - vCopied))
           If vBuffer.Length <> vParse Then
             vBuffer = New Byte(vParse - 1) {}
           End If
@@ -132,12 +132,12 @@ Friend Class ClsCopy
     Get
       ' These return at least 1, so rate and percentage divisions never divide by zero. An empty
       ' file reports a TotalSize of 1.
-      Return Max(1, Environment.TickCount - mStart)
+      Return MdlFriend.Max(1, Environment.TickCount - mStart)
     End Get
   End Property
   Public ReadOnly Property TotalSize() As Long
     Get
-      Return Max(1L, mTotalSize)
+      Return MdlFriend.Max(1L, mTotalSize)
     End Get
   End Property
   Public ReadOnly Property CopiedSize() As Long

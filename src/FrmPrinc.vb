@@ -172,14 +172,15 @@ Friend Class FrmPrinc
 
         LstSrc.Items.Remove(wObj)
 
+        ' The removed path goes back into the text box, so it can be added again.
+        TxtPath.Text = wObj.ToString
+
         If LstSrc.Items.Count = 0 Then Exit Sub
 
         If wIndex >= LstSrc.Items.Count Then wIndex -= 1
 
         LstSrc.SelectedIndex = wIndex
 
-        ' The removed path goes back into the text box, so it can be added again.
-        TxtPath.Text = wObj.ToString
         Control()
 
     End Sub

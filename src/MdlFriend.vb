@@ -1,10 +1,11 @@
 Imports System.Reflection
 
-Module MdlFriend
+Partial Module MdlFriend
 
   ''' <summary>
   ''' Ties return pB. Uses the default comparer, so T must be comparable.
   ''' </summary>
+  <System.Runtime.CompilerServices.Extension()>
   Friend Function Min(Of T)(ByVal pA As T, ByVal pB As T) As T
     Dim vComparer As System.Collections.Generic.Comparer(Of T) = System.Collections.Generic.Comparer(Of T).Default
     If vComparer.Compare(pA, pB) < 0 Then
@@ -14,6 +15,7 @@ Module MdlFriend
     End If
   End Function
 
+  <System.Runtime.CompilerServices.Extension()>
   Friend Function Max(Of T)(ByVal pA As T, ByVal pB As T) As T
     Dim vComparer As System.Collections.Generic.Comparer(Of T) = System.Collections.Generic.Comparer(Of T).Default
     If vComparer.Compare(pA, pB) < 0 Then
@@ -27,6 +29,7 @@ Module MdlFriend
   ''' Formats a byte count with French unit suffixes, rounded to two decimals. For example, 1536
   ''' becomes 1.5 Ko.
   ''' </summary>
+  <System.Runtime.CompilerServices.Extension()>
   Friend Function GetSize(ByVal pSize As Long) As String
     If pSize < 1024 Then
       Return pSize & " o"
