@@ -60,7 +60,7 @@ Friend Class ClsCopy
         While vCopied < vSrcFile.Length
           ' The last block shrinks to the remainder. For example, 5000 bytes are copied as 2048,
           ' 2048 and 904.
-          vParse = MdlFriend.Min(vParse, CInt(vSrcFile.Length - vCopied))
+          vParse = CInt(MdlFriend.Min(vParse, vSrcFile.Length - vCopied))
           If vBuffer.Length <> vParse Then
             vBuffer = New Byte(vParse - 1) {}
           End If
