@@ -1,7 +1,7 @@
 Public Class StartTests
   <Fact>
   Public Sub StartOpensMainWindowAndLog()
-    Dim vTmp As String = Helpers.NewDir("start")
+    Dim vTmp As String = Helpers.NewDir("/tmp/ctk-start")
     Dim vInfo As New Diagnostics.ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CutToKey.exe") & """")
     vInfo.UseShellExecute = False
     vInfo.EnvironmentVariables("TMPDIR") = vTmp
