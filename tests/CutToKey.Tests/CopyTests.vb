@@ -20,9 +20,7 @@ Public Class CopyTests
     Run("mount", "-t tmpfs -o size=1m tmpfs /tmp/ctk-full")
     Try
       ' Larger than 2 GB, so that block sizes past Integer are reached too.
-      Using vSparse As New FileStream("/tmp/ctk-copy/big.bin", FileMode.Create)
-        vSparse.SetLength(3L * 1024 * 1024 * 1024)
-      End Using
+      NewSparseFile("/tmp/ctk-copy/big.bin", 3L * 1024 * 1024 * 1024)
       Dim vBox = Answer("Erreur de copie", "OK")
       Dim vCopy As New ClsCopy("/tmp/ctk-copy/big.bin", "/tmp/ctk-full/big.bin")
       Assert.True(vBox.Result)

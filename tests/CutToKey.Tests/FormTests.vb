@@ -179,9 +179,7 @@ Public Class FormTests
   Public Sub StopLetsTheCopiesUnderWayFinishAndTheCountChangesWhileWorkRuns()
     NewDir("/s7")
     For vI As Integer = 1 To 6
-      Using vSparse As New FileStream("/s7/f" & vI, FileMode.Create)
-        vSparse.SetLength(150000000 + vI)
-      End Using
+      NewSparseFile("/s7/f" & vI, 150000000 + vI)
     Next
     Using vFrm As FrmPrinc = Started(1, "/k7", "/k8")
       Dim vEnd As Date = Date.Now.AddSeconds(10)

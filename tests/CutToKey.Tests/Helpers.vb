@@ -20,6 +20,15 @@ Friend Module Helpers
     Return vBytes
   End Function
 
+  ''' <summary>
+  ''' A file of pSize bytes that takes no room on the disk until written.
+  ''' </summary>
+  Friend Sub NewSparseFile(ByVal pFile As String, ByVal pSize As Long)
+    Using vSparse As New FileStream(pFile, FileMode.Create)
+      vSparse.SetLength(pSize)
+    End Using
+  End Sub
+
   Friend Function Run(ByVal pFile As String, ByVal pArgs As String) As String
     Dim vInfo As New Diagnostics.ProcessStartInfo(pFile, pArgs)
     vInfo.UseShellExecute = False

@@ -52,9 +52,7 @@ Public Class WorkTests
   Public Sub AFileThatFitsNowhereStaysAndTheWorkEnds()
     Dim vDrive As DriveInfo = MountDrive("/k7")
     NewDir("/s7")
-    Using vSparse As New FileStream("/s7/huge", FileMode.Create)
-      vSparse.SetLength(vDrive.AvailableFreeSpace + 1024L * 1024 * 1024)
-    End Using
+    NewSparseFile("/s7/huge", vDrive.AvailableFreeSpace + 1024L * 1024 * 1024)
     NewFile("/s7/small", 10)
     Dim vWork As New ClsWork(New String() {"/s7"}, New DriveInfo() {vDrive}, 2)
     WaitIdle()
