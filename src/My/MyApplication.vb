@@ -19,9 +19,7 @@ Namespace My
       LanvoZo.NHLog.NHLog.AddLog("Application", "Exception non gérée : {0}", e.Exception, LanvoZo.NHLog.NHLog.EPrio.CRIT)
       ' An ObjectDisposedException is only logged. The default button is No, so the application
       ' keeps running unless the user confirms.
-      If Not TypeOf e.Exception Is ObjectDisposedException AndAlso MessageBox.Show("Exception non gérée dans l'application, voulez-vous arrêter le programme ?" & ControlChars.CrLf & e.Exception.ToString() & ControlChars.CrLf & "Si le problème persiste, envoyez la capture d'écran ou le fichier journal à l'auteur (author@mail.example Fr/En)", "CutToKey", MessageBoxButtons.YesNo, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-        e.ExitApplication = True
-      End If
+      e.ExitApplication = Not TypeOf e.Exception Is ObjectDisposedException AndAlso MessageBox.Show("Exception non gérée dans l'application, voulez-vous arrêter le programme ?" & ControlChars.CrLf & e.Exception.ToString() & ControlChars.CrLf & "Si le problème persiste, envoyez la capture d'écran ou le fichier journal à l'auteur (author@mail.example Fr/En)", "CutToKey", MessageBoxButtons.YesNo, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button2) = DialogResult.Yes
     End Sub
 
   End Class

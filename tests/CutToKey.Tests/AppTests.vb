@@ -42,15 +42,19 @@ Public Class AppTests
   Public Sub AnUnhandledExceptionIsLoggedAndAsksWhetherToQuit()
     Dim vFrom As Long, vLog As String = OpenLog(vFrom)
     Dim vApp As New Global.CutToKey.My.MyApplication()
-    Dim vArgs As New ApplicationServices.UnhandledExceptionEventArgs(False, New InvalidOperationException("panne"))
+    Dim vAsk = Function(pEx As Exception) As Boolean
+                 Dim vArgs As New ApplicationServices.UnhandledExceptionEventArgs(True, pEx) ' as the runtime raises it
+                 CallMember(vApp, "MyApplication_UnhandledException", Nothing, vArgs)
+                 Return vArgs.ExitApplication
+               End Function
     Dim vBox = Answer("CutToKey", "Yes")
-    CallMember(vApp, "MyApplication_UnhandledException", Nothing, vArgs)
+    Assert.False(vAsk(New ObjectDisposedException("fenêtre"))) ' no box: one would be answered Yes
+    Assert.True(vAsk(New InvalidOperationException("panne")))
     Assert.True(vBox.Result)
-    Assert.True(vArgs.ExitApplication)
     Assert.Contains("[CRIT] Application : Exception non gérée : System.InvalidOperationException: panne", ReadLog(vLog, vFrom))
 
-    vArgs = New ApplicationServices.UnhandledExceptionEventArgs(False, New ObjectDisposedException("fenêtre"))
-    CallMember(vApp, "MyApplication_UnhandledException", Nothing, vArgs)
-    Assert.False(vArgs.ExitApplication)
+    vBox = Answer("CutToKey", "No")
+    Assert.False(vAsk(New InvalidOperationException("panne")))
+    Assert.True(vBox.Result)
   End Sub
 End Class
