@@ -10,7 +10,8 @@ Friend MustInherit Class ClsBaseThread
   Private mThread As Thread
 
   ''' <summary>
-  ''' Shared by every worker. Each instance adds and removes itself from its own thread.
+  ''' Shared by every worker. Each instance adds and removes itself from its own thread, so every
+  ''' change and read holds its lock.
   ''' </summary>
   Private Shared msLstThread As New List(Of ClsBaseThread)
 
@@ -33,11 +34,15 @@ Friend MustInherit Class ClsBaseThread
 #Region "Partage"
   'Gestion de la liste des threads en cours
   Private Shared Sub Add(ByVal pObj As ClsBaseThread)
-    msLstThread.Add(pObj)
+    SyncLock msLstThread
+      msLstThread.Add(pObj)
+    End SyncLock
   End Sub
 
   Private Shared Sub Remove(ByVal pObj As ClsBaseThread)
-    msLstThread.Remove(pObj)
+    SyncLock msLstThread
+      msLstThread.Remove(pObj)
+    End SyncLock
   End Sub
 
   'Arrêter tous les threads
@@ -52,14 +57,16 @@ Friend MustInherit Class ClsBaseThread
     If pWait Then
       'En attente que tous les threads soient arrétés
       'Pour cela, StopThread change msLstThread
-      While msLstThread.Count > 0
+      Dim vFirst As ClsBaseThread = First()
+      While vFirst IsNot Nothing
         Try
           ' This loop ends only once each worker has removed itself from the list. Exceptions are
           ' swallowed so the loop keeps trying.
-          msLstThread(0).StopThread(True, pHurry)
+          vFirst.StopThread(True, pHurry)
           Sleep(0)
         Catch ex As Exception
         End Try
+        vFirst = First()
       End While
       Return
     End If
@@ -67,23 +74,37 @@ Friend MustInherit Class ClsBaseThread
     'Copie temporaire de la liste afin de ne pas modifier la collection pendant l'itération
     Dim vCopy As New List(Of ClsBaseThread)()
     ' A copy is needed because workers remove themselves from the list while it is being walked.
-    vCopy.AddRange(msLstThread)
+    SyncLock msLstThread
+      vCopy.AddRange(msLstThread)
+    End SyncLock
     For Each vThread As ClsBaseThread In vCopy
       'Le thread va se supprimer lui-même de la liste
       vThread.StopThread(False)
     Next
   End Sub
 
+  ''' <summary>
+  ''' The first worker of the list, or Nothing once it is empty. The lock is not held while it is
+  ''' stopped, since the worker needs it to leave the list.
+  ''' </summary>
+  Private Shared Function First() As ClsBaseThread
+    SyncLock msLstThread
+      Return If(msLstThread.Count > 0, msLstThread(0), Nothing)
+    End SyncLock
+  End Function
+
   Friend Shared Function GetObjects(ByVal [Object] As Type) As List(Of ClsBaseThread)
     Dim vLst As New List(Of ClsBaseThread)()
 
-    For Each vThread As ClsBaseThread In msLstThread
-      ' A null type gives an empty list.
-      If [Object] IsNot Nothing AndAlso [Object].IsInstanceOfType(vThread) Then
-        vLst.Add(vThread)
-      End If
+    SyncLock msLstThread
+      For Each vThread As ClsBaseThread In msLstThread
+        ' A null type gives an empty list.
+        If [Object] IsNot Nothing AndAlso [Object].IsInstanceOfType(vThread) Then
+          vLst.Add(vThread)
+        End If
 
-    Next
+      Next
+    End SyncLock
 
     Return vLst
   End Function
@@ -91,12 +112,14 @@ Friend MustInherit Class ClsBaseThread
   Friend Shared Function GetObjects(Of T As ClsBaseThread)() As List(Of T)
     Dim vLst As New List(Of T)()
 
-    For Each vThread As ClsBaseThread In msLstThread
-      If TypeOf vThread Is T Then
-        vLst.Add(CType(vThread, T))
-      End If
+    SyncLock msLstThread
+      For Each vThread As ClsBaseThread In msLstThread
+        If TypeOf vThread Is T Then
+          vLst.Add(CType(vThread, T))
+        End If
 
-    Next
+      Next
+    End SyncLock
 
     Return vLst
   End Function
@@ -137,6 +160,8 @@ Friend MustInherit Class ClsBaseThread
           ProSubThread()
         End If
       Catch ex As Exception
+        ' An aborted worker goes on as any other, so it still leaves the list.
+        If TypeOf ex Is ThreadAbortException Then Thread.ResetAbort()
         LanvoZo.NHLog.NHLog.AddLog("ClsBaseThread.SubThread", "Exception (1) du thread ""{0}"" : {1}", mThread.Name, ex)
         'Exécution du délégué sur le thread d'origine en cas d'erreur
         Try
@@ -160,7 +185,8 @@ Friend MustInherit Class ClsBaseThread
 #Region "Partage"
   ''' <summary>
   ''' Only this instance's flag is cleared, so ProSubThread must poll it to stop. While waiting, UI
-  ''' messages are pumped so a call from the form does not freeze it.
+  ''' messages are pumped so a call from the form does not freeze it. With pHurry, a worker still
+  ''' running after five seconds is aborted.
   ''' </summary>
   Friend Overridable Sub StopThread(Optional ByVal pWait As Boolean = False, Optional ByVal pHurry As Boolean = False)
     LanvoZo.NHLog.NHLog.AddLog("ClsBaseThread.StopThread", "Wait {0},Hurry {1}", pWait, pHurry)
@@ -171,7 +197,7 @@ Friend MustInherit Class ClsBaseThread
     If pWait Then
       Dim vCount As Integer = Environment.TickCount
       While mThread IsNot Nothing AndAlso mThread.IsAlive
-        If pHurry AndAlso Environment.TickCount - 5000 < vCount Then
+        If pHurry AndAlso Environment.TickCount - 5000 > vCount Then
           vCount = Environment.TickCount
           mThread.Abort()
           Sleep(10)

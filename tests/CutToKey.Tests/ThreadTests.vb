@@ -38,13 +38,35 @@ Public Class ThreadTests
   End Sub
 
   <Fact>
-  Public Sub StopThreadSetsCanRunAndHurry()
+  Public Sub StopThreadInAHurryLetsTheWorkerLeaveByItself()
     Dim vRuns As New List(Of String)
     Dim vThread As ClsDelegateThread = Looping("pressé", vRuns)
     Threading.Thread.Sleep(700)
-    vThread.StopThread(False, True)
-    WaitIdle()
+    vThread.StopThread(True, True)
+    Assert.Empty(ClsBaseThread.GetObjects(GetType(ClsBaseThread)))
     Assert.Equal(New String() {"pressé", "hurry"}, vRuns)
+  End Sub
+
+  <Fact>
+  Public Sub StopThreadInAHurryAbortsAWorkerThatIgnoresCanRunAfterFiveSeconds()
+    Dim vErrors As New List(Of Exception)
+    Dim vThread As New ClsDelegateThread("sourd", Sub(t)
+                                                    Do
+                                                      Threading.Thread.Sleep(5)
+                                                    Loop
+                                                  End Sub,
+                                         Function(t, ex)
+                                           vErrors.Add(ex)
+                                           Return True
+                                         End Function)
+    Threading.Thread.Sleep(700)
+    Dim vWatch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+    vThread.StopThread(True, True)
+    Assert.InRange(vWatch.ElapsedMilliseconds, 4900, 8000)
+    Assert.IsType(Of Threading.ThreadAbortException)(vErrors.Single())
+    Assert.Empty(ClsBaseThread.GetObjects(GetType(ClsBaseThread)))
+    Assert.True(Threading.Tasks.Task.Run(Sub() ClsBaseThread.StopAllThreads(True, True)).Wait(10000), "the quit hangs")
+    ClsBaseThread.StopAllThreads(False)
   End Sub
 
   <Fact>

@@ -35,12 +35,9 @@ Public Class WorkTests
       Dim vMax As Integer = 0
       Threading.Thread.Sleep(100)
       While ClsBaseThread.GetObjects(GetType(ClsBaseThread)).Count > 0
-        Try
-          Dim vRoots As String() = ClsBaseThread.GetObjects(Of ClsCopy)().Select(Function(c) c.Destination.Substring(0, 3)).ToArray()
-          Assert.Equal(vRoots.Distinct().Count(), vRoots.Length)
-          vMax = Math.Max(vMax, vRoots.Length)
-        Catch ex As InvalidOperationException ' the list changed while it was read
-        End Try
+        Dim vRoots As String() = ClsBaseThread.GetObjects(Of ClsCopy)().Select(Function(c) c.Destination.Substring(0, 3)).ToArray()
+        Assert.Equal(vRoots.Distinct().Count(), vRoots.Length)
+        vMax = Math.Max(vMax, vRoots.Length)
         Threading.Thread.Sleep(5)
       End While
       Assert.Equal(Math.Min(vNb, 2), vMax)
