@@ -64,11 +64,11 @@ Friend Class ClsCopy
           If vBuffer.Length <> vParse Then
             vBuffer = New Byte(vParse - 1) {}
           End If
-          vSrcFile.Read(vBuffer, 0, vParse)
-          vDstFile.Write(vBuffer, 0, vParse)
+          Dim vRead As Integer = vSrcFile.Read(vBuffer, 0, vParse)
+          vDstFile.Write(vBuffer, 0, vRead)
           vDstFile.Flush()
 
-          vCopied += vParse
+          vCopied += vRead
           ' Read by other threads to show progress.
           mCopiedSize = vCopied
         End While
