@@ -74,7 +74,7 @@ Friend Class FrmPrinc
 
 #Region "Controles fenetre"
 
-    Private Sub CmdDrives_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDrives.DropDown
+    Private Sub CmbDrives_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDrives.DropDown
 
         Dim wLstDrv As New List(Of DriveInfo)
 
@@ -86,7 +86,7 @@ Friend Class FrmPrinc
 
     End Sub
 
-    Private Sub CmdDrives_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDrives.SelectedIndexChanged
+    Private Sub CmbDrives_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDrives.SelectedIndexChanged
         Control()
 
     End Sub
