@@ -217,57 +217,56 @@ Friend Class FrmPrinc
 #Region "Control"
     Private Sub Control()
 
-        Dim wInErr As Boolean
+        Dim wIdle As Boolean
         Dim wWork As List(Of ClsWork) = ClsBaseThread.GetObjects(Of ClsWork)()
         Dim wLst As List(Of ClsCopy) = ClsBaseThread.GetObjects(Of ClsCopy)()
-        Dim wFound As Boolean
+        Dim wCanAdd As Boolean
         Dim wObj As Object
         Dim wI As Integer
 
         ' True only when no ClsWork and no ClsCopy exist. Source and destination lists may be
         ' edited only in that idle state.
-        wInErr = wWork.Count = 0 And wLst.Count = 0
-        wFound = wInErr
+        wIdle = wWork.Count = 0 And wLst.Count = 0
         ' While work runs the button stays enabled so it can stop the work. When only copies
         ' remain, it is disabled.
         CmdStart.Enabled = LstDest.Items.Count > 0 And _
                             LstSrc.Items.Count > 0 And _
-                            (wInErr Or wWork.Count > 0)
+                            (wIdle Or wWork.Count > 0)
         CmdStart.Text = MdlFriend.IIf(wWork.Count > 0, "&Arrêter", "&Démarrer")
 
         wObj = CmbDrives.SelectedItem
-        wFound = (wObj IsNot Nothing) And wInErr
+        wCanAdd = (wObj IsNot Nothing) And wIdle
 
         For Each wObj2 As Object In LstDest.Items
             ' LstDest holds ClsDrive while the combo holds DriveInfo. ClsDrive.Equals accepts
             ' either and compares root paths, which prevents adding the same drive twice.
             If (wObj2.Equals(wObj)) Then
-                wFound = False
+                wCanAdd = False
                 Exit For
             End If
         Next
-        CmdDrvAdd.Enabled = wFound
+        CmdDrvAdd.Enabled = wCanAdd
 
 
         wI = LstDest.SelectedIndex
         If wI = -1 Then
             CmdDrvRmv.Enabled = False
         Else
-            CmdDrvRmv.Enabled = wInErr
+            CmdDrvRmv.Enabled = wIdle
         End If
 
-        wFound = Directory.Exists(TxtPath.Text) And wInErr
+        wCanAdd = Directory.Exists(TxtPath.Text) And wIdle
         For Each wStr As String In LstSrc.Items
             ' The check ignores case, so a folder differing only in case cannot be added twice.
             If wStr.ToLower = TxtPath.Text.ToLower Then
-                wFound = False
+                wCanAdd = False
                 Exit For
             End If
         Next
-        CmdSrcAdd.Enabled = wFound
+        CmdSrcAdd.Enabled = wCanAdd
 
-        CmdSrcDel.Enabled = LstSrc.SelectedIndex > -1 And wInErr
-        CmdSrcRmv.Enabled = LstSrc.SelectedIndex > -1 And wInErr
+        CmdSrcDel.Enabled = LstSrc.SelectedIndex > -1 And wIdle
+        CmdSrcRmv.Enabled = LstSrc.SelectedIndex > -1 And wIdle
 
     End Sub
 
