@@ -76,12 +76,9 @@ Friend Class FrmPrinc
 
     Private Sub CmbDrives_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDrives.DropDown
 
-        Dim wLstDrv As New List(Of DriveInfo)
-
         CmbDrives.Items.Clear()
         ' Drives are re-read on each drop-down, so newly inserted drives appear.
-        wLstDrv.AddRange(My.Computer.FileSystem.Drives)
-        CmbDrives.Items.AddRange(wLstDrv.ToArray)
+        CmbDrives.Items.AddRange(My.Computer.FileSystem.Drives.ToArray)
         Control()
 
     End Sub
@@ -358,30 +355,30 @@ Friend Class FrmPrinc
 
         Try
 
-            Dim wmili As Integer
+            Dim wLeft As Integer
             Dim wLst As List(Of Integer)
             Dim wRet As String
 
             'XC = X*C/U - X
 
-            wmili = CInt((((pTime * pTot) / pUsed) - pTime) / 1000)
+            wLeft = CInt((((pTime * pTot) / pUsed) - pTime) / 1000)
             wLst = New List(Of Integer)
             ' Each divisor turns the value into the next unit: 60 seconds, 60 minutes, 24 hours.
             ' Whatever is left after the three becomes a day count, written before a comma.
             wLst.AddRange(New Integer() {60, 60, 24})
             wRet = ""
-            Do While wLst.Count > 0 And wmili > 0
+            Do While wLst.Count > 0 And wLeft > 0
 
                 If wRet.Length = 0 Then
-                    wRet = Strings.Right("0" & wmili Mod wLst(0), 2)
+                    wRet = Strings.Right("0" & wLeft Mod wLst(0), 2)
                 Else
-                    wRet = Strings.Right("0" & wmili Mod wLst(0), 2) & ":" & wRet
+                    wRet = Strings.Right("0" & wLeft Mod wLst(0), 2) & ":" & wRet
                 End If
 
-                wmili = CInt((wmili - (wmili Mod wLst(0))) / wLst(0))
+                wLeft = wLeft \ wLst(0)
                 wLst.RemoveAt(0)
             Loop
-            If wmili > 0 Then wRet = wmili & "," & wRet
+            If wLeft > 0 Then wRet = wLeft & "," & wRet
             Return wRet
 
         Catch ex As Exception
@@ -428,8 +425,7 @@ Friend Class FrmPrinc
 
     Private Sub UDNbCpy_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UDNbCpy.ValueChanged
 
-        Dim wLst As New List(Of ClsWork)
-        wLst.AddRange(ClsBaseThread.GetObjects(Of ClsWork)())
+        Dim wLst As List(Of ClsWork) = ClsBaseThread.GetObjects(Of ClsWork)()
         If wLst.Count > 0 Then
             ' Only the first running ClsWork receives the new parallel count.
             wLst(0).NbSimulCopy = Convert.ToInt32(UDNbCpy.Value)
