@@ -93,13 +93,13 @@ Friend MustInherit Class ClsBaseThread
     End SyncLock
   End Function
 
-  Friend Shared Function GetObjects(ByVal [Object] As Type) As List(Of ClsBaseThread)
+  Friend Shared Function GetObjects(ByVal pType As Type) As List(Of ClsBaseThread)
     Dim vLst As New List(Of ClsBaseThread)()
 
     SyncLock msLstThread
       For Each vThread As ClsBaseThread In msLstThread
         ' A null type gives an empty list.
-        If [Object] IsNot Nothing AndAlso [Object].IsInstanceOfType(vThread) Then
+        If pType IsNot Nothing AndAlso pType.IsInstanceOfType(vThread) Then
           vLst.Add(vThread)
         End If
 
@@ -212,8 +212,7 @@ Friend MustInherit Class ClsBaseThread
 
   Friend ReadOnly Property IsRun() As Boolean
     Get
-      ' True only while the thread exists and is alive.
-      Return Not (mThread Is Nothing OrElse Not mThread.IsAlive)
+      Return mThread IsNot Nothing AndAlso mThread.IsAlive
     End Get
   End Property
 
