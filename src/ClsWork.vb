@@ -57,7 +57,7 @@ Friend Class ClsWork
 	Protected Overrides Sub ProSubThread()
 
 		' Attente du démarrage complet de l'application
-		While Me.mNbSimulCopy = 0 And Mybase.mCanRun And msCanRun
+		While mNbSimulCopy = 0 And mCanRun And msCanRun
 			Sleep(10)
 		End While
 		' A stop requested during the wait leaves before any scanning.
@@ -66,23 +66,23 @@ Friend Class ClsWork
 		' Scan des fichiers
 		Dim lLstDir As String()
 		Dim lLstFile As String()
-		Dim lTot As String = ""
+		Dim lFolder As String = ""
 		Dim lInd As Integer = 0
 		Dim lPos As Long = 0
 		Dim lFile As ClsFile = Nothing
 		While (mCanRun And msCanRun And mSrc.Count > 0)
-			lTot = mSrc.Pop()
+			lFolder = mSrc.Pop()
 			Try
-				lLstDir = Directory.GetDirectories(lTot)
-				lLstFile = Directory.GetFiles(lTot)
+				lLstDir = Directory.GetDirectories(lFolder)
+				lLstFile = Directory.GetFiles(lFolder)
 			Catch ex As Exception
-				AddLog("ThreadWork", "Exception lors de l'accès au dossier ""{0}"" : {1}", lTot, ex, EPrio.Warning)
+				AddLog("ThreadWork", "Exception lors de l'accès au dossier ""{0}"" : {1}", lFolder, ex, EPrio.Warning)
 				' Empty arrays let the rest of the pass run with nothing to add for this folder.
 				lLstDir = New String() {}
 				lLstFile = New String() {}
 				' The box has no owner and blocks this thread until answered, so the scan pauses
 				' meanwhile.
-				If MessageBox.Show("Une erreur est survenue lors de l'accès au dossier """ & lTot & """ : " & ex.Message & vbCrLf & "Voulez-vous arrêter l'analyse ?", "Erreur listage", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
+				If MessageBox.Show("Une erreur est survenue lors de l'accès au dossier """ & lFolder & """ : " & ex.Message & vbCrLf & "Voulez-vous arrêter l'analyse ?", "Erreur listage", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
 					StopThread(False, False)
 					AddLog("ThreadWork", "Arrêt apès la question", EPrio.Info)
 				End If
