@@ -24,7 +24,6 @@ Friend Class ClsCopy
     ' The paths must not be Nothing. An empty path stops the thread before any copy.
     If mSrc.Length = 0 Or mDst.Length = 0 Then
       StopThread(False)
-      Return
     End If
   End Sub
 
@@ -56,15 +55,15 @@ Friend Class ClsCopy
         'Lecture/écriture
         Dim vBuffer() As Byte = New Byte(2048 - 1) {}
         Dim vCopied As Long = 0
-        Dim vParse As Integer = 2048
+        Dim vBlock As Integer = 2048
         While vCopied < vSrcFile.Length
           ' The last block shrinks to the remainder. For example, 5000 bytes are copied as 2048,
           ' 2048 and 904.
-          vParse = CInt(MdlFriend.Min(vParse, vSrcFile.Length - vCopied))
-          If vBuffer.Length <> vParse Then
-            vBuffer = New Byte(vParse - 1) {}
+          vBlock = CInt(MdlFriend.Min(vBlock, vSrcFile.Length - vCopied))
+          If vBuffer.Length <> vBlock Then
+            vBuffer = New Byte(vBlock - 1) {}
           End If
-          Dim vRead As Integer = vSrcFile.Read(vBuffer, 0, vParse)
+          Dim vRead As Integer = vSrcFile.Read(vBuffer, 0, vBlock)
           vDstFile.Write(vBuffer, 0, vRead)
           vDstFile.Flush()
 
